@@ -304,7 +304,7 @@ Public Class BlackjackForm
 
 			'Break card header into suit and card no.
 			strSuit = strCardNo.Substring(0, 1)
-			' The first character and the next two form the image file name, cards\_ plus those
+			' The first character and the next two form the image file name, cards/_ plus those
 			' three characters plus .png, under the application directory.
 			strCardType = strCardNo.Substring(1, 2)
 
@@ -322,7 +322,7 @@ Public Class BlackjackForm
 			CardPa.Visible = True
 			' A missing image file throws, and the enclosing Try ends the deal at this point. The
 			' bet deduction and the dealer cards further down are then skipped.
-			CardPa.Image = Image.FromFile(getAppDir() & "cards\_" & strSuit & strCardType & ".png")
+			CardPa.Image = Image.FromFile(getAppDir() & "cards/_" & strSuit & strCardType & ".png")
 
 			'Assign value to the player
 			intP1CardValue = CInt(strNo)   'Determine card value
@@ -349,7 +349,7 @@ Public Class BlackjackForm
 
 			'Show the pic
 			CardPb.Visible = True
-			CardPb.Image = Image.FromFile(getAppDir() & "cards\_" & strSuit & strCardType & ".png")
+			CardPb.Image = Image.FromFile(getAppDir() & "cards/_" & strSuit & strCardType & ".png")
 
 			'Assign value to the player
 			intP1CardValue = CInt(strNo)   'Determine card value
@@ -382,7 +382,7 @@ Public Class BlackjackForm
 
 			'Show the pic
 			CardDa.Visible = True
-			CardDa.Image = Image.FromFile(getAppDir() & "cards\_" & strSuit & strCardType & ".png")
+			CardDa.Image = Image.FromFile(getAppDir() & "cards/_" & strSuit & strCardType & ".png")
 
 			'Assign value to the dealer
 			intd1CardValue = CInt(strNo)   'Determine card value
@@ -410,7 +410,7 @@ Public Class BlackjackForm
 			' always counted.
 			If intTurnNumber = 2 Then
 				'Show the pic
-				CardDb.Image = Image.FromFile(getAppDir() & "cards\_" & strSuit & strCardType & ".png")
+				CardDb.Image = Image.FromFile(getAppDir() & "cards/_" & strSuit & strCardType & ".png")
 
 				'Assign value to the dealer
 				intd1CardValue = CInt(strNo)   'Determine card value
@@ -490,7 +490,7 @@ Public Class BlackjackForm
 				End If
 				'Show the pic
 				CardPc.Visible = True
-				CardPc.Image = Image.FromFile(getAppDir() & "cards\_" & strSuit & strCardType & ".png")
+				CardPc.Image = Image.FromFile(getAppDir() & "cards/_" & strSuit & strCardType & ".png")
 
 				'Assign value to the player
 				intP1CardValue = CInt(strNo)   'Determine card value
@@ -559,7 +559,7 @@ Public Class BlackjackForm
 				End If
 				'Show the pic
 				CardPd.Visible = True
-				CardPd.Image = Image.FromFile(getAppDir() & "cards\_" & strSuit & strCardType & ".png")
+				CardPd.Image = Image.FromFile(getAppDir() & "cards/_" & strSuit & strCardType & ".png")
 
 				'Assign value to the player
 				intP1CardValue = CInt(strNo)   'Determine card value
@@ -625,7 +625,7 @@ Public Class BlackjackForm
 				End If
 				'Show the pic
 				CardPe.Visible = True
-				CardPe.Image = Image.FromFile(getAppDir() & "cards\_" & strSuit & strCardType & ".png")
+				CardPe.Image = Image.FromFile(getAppDir() & "cards/_" & strSuit & strCardType & ".png")
 
 				'Assign value to the player
 				intP1CardValue = CInt(strNo)   'Determine card value
@@ -691,7 +691,7 @@ Public Class BlackjackForm
 				End If
 				'Show the pic
 				CardPf.Visible = True
-				CardPf.Image = Image.FromFile(getAppDir() & "cards\_" & strSuit & strCardType & ".png")
+				CardPf.Image = Image.FromFile(getAppDir() & "cards/_" & strSuit & strCardType & ".png")
 
 				'Assign value to the player
 				intP1CardValue = CInt(strNo)   'Determine card value
@@ -757,7 +757,7 @@ Public Class BlackjackForm
 				End If
 				'Show the pic
 				CardPg.Visible = True
-				CardPg.Image = Image.FromFile(getAppDir() & "cards\_" & strSuit & strCardType & ".png")
+				CardPg.Image = Image.FromFile(getAppDir() & "cards/_" & strSuit & strCardType & ".png")
 
 				'Assign value to the player
 				intP1CardValue = CInt(strNo)   'Determine card value
@@ -825,7 +825,7 @@ Public Class BlackjackForm
 				End If
 				'Show the pic
 				CardPh.Visible = True
-				CardPh.Image = Image.FromFile(getAppDir() & "cards\_" & strSuit & strCardType & ".png")
+				CardPh.Image = Image.FromFile(getAppDir() & "cards/_" & strSuit & strCardType & ".png")
 
 				'Assign value to the player
 				intP1CardValue = CInt(strNo)   'Determine card value
@@ -1028,7 +1028,7 @@ Public Class BlackjackForm
 					'Show the pic
 					DealersHiddenCard.BringToFront()
 					CardDc.Visible = True
-					CardDc.Image = Image.FromFile(getAppDir() & "cards\_" & strSuit & strCardType & ".png")
+					CardDc.Image = Image.FromFile(getAppDir() & "cards/_" & strSuit & strCardType & ".png")
 
 					'Assign value to the dealer
 					intd1CardValue = CInt(strNo)   'Determine card value
@@ -1079,7 +1079,7 @@ Public Class BlackjackForm
 					'Show the pic
 					DealersHiddenCard.BringToFront()
 					CardDc.Visible = True
-					CardDc.Image = Image.FromFile(getAppDir() & "cards\_" & strSuit & strCardType & ".png")
+					CardDc.Image = Image.FromFile(getAppDir() & "cards/_" & strSuit & strCardType & ".png")
 
 					'Assign value to the dealer
 					intd1CardValue = CInt(strNo)   'Determine card value
@@ -1125,7 +1125,7 @@ Public Class BlackjackForm
 						'Show the pic
 						DealersHiddenCard.BringToFront()
 						CardDd.Visible = True
-						CardDd.Image = Image.FromFile(getAppDir() & "cards\_" & strSuit & strCardType & ".png")
+						CardDd.Image = Image.FromFile(getAppDir() & "cards/_" & strSuit & strCardType & ".png")
 
 						'Assign value to the dealer
 						intd1CardValue = CInt(strNo)
@@ -1153,7 +1153,7 @@ Public Class BlackjackForm
 						'Show the pic
 						DealersHiddenCard.BringToFront()
 						CardDe.Visible = True
-						CardDe.Image = Image.FromFile(getAppDir() & "cards\_" & strSuit & strCardType & ".png")
+						CardDe.Image = Image.FromFile(getAppDir() & "cards/_" & strSuit & strCardType & ".png")
 
 						'Assign value to the dealer
 						intd1CardValue = CInt(strNo)   'Determine card value
@@ -1454,7 +1454,7 @@ Public Class BlackjackForm
 
 			'Show the pic
 			CardPa.Visible = True
-			CardPa.Image = Image.FromFile(getAppDir() & "cards\_" & strSuit & strCardType & ".png")
+			CardPa.Image = Image.FromFile(getAppDir() & "cards/_" & strSuit & strCardType & ".png")
 
 			'Assign value to the player
 			intP1CardValue = CInt(strNo)   'Determine card value
@@ -1481,7 +1481,7 @@ Public Class BlackjackForm
 
 			'Show the pic
 			CardPb.Visible = True
-			CardPb.Image = Image.FromFile(getAppDir() & "cards\_" & strSuit & strCardType & ".png")
+			CardPb.Image = Image.FromFile(getAppDir() & "cards/_" & strSuit & strCardType & ".png")
 
 			'Assign value to the player
 			intP1CardValue = CInt(strNo)   'Determine card value
@@ -1513,7 +1513,7 @@ Public Class BlackjackForm
 
 			'Show the pic
 			CardDa.Visible = True
-			CardDa.Image = Image.FromFile(getAppDir() & "cards\_" & strSuit & strCardType & ".png")
+			CardDa.Image = Image.FromFile(getAppDir() & "cards/_" & strSuit & strCardType & ".png")
 
 			'Assign value to the dealer
 			intd1CardValue = CInt(strNo)   'Determine card value
@@ -1543,7 +1543,7 @@ Public Class BlackjackForm
 				intDCardTally = intDCardTally + intd1CardValue  'Add value to the tally
 				'Show the pic
 				CardDb.Visible = True
-				CardDb.Image = Image.FromFile(getAppDir() & "cards\_" & strSuit & strCardType & ".png")
+				CardDb.Image = Image.FromFile(getAppDir() & "cards/_" & strSuit & strCardType & ".png")
 			End If
 			HitButton2.Visible = True
 			HitButton2.Enabled = True
@@ -1596,7 +1596,7 @@ Public Class BlackjackForm
 	End Sub
 
 	Public Function getAppDir() As String
-		' The base directory ends with a path separator, which the "cards\_" image paths rely on.
+		' The base directory ends with a path separator, which the "cards/_" image paths rely on.
 		getAppDir = System.AppDomain.CurrentDomain.BaseDirectory
 	End Function
 End Class

@@ -11,6 +11,18 @@ Public MustInherit Class TableTest
 	Protected ReadOnly WorkDir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
 	Protected Table As BlackjackForm
 
+	''' <summary>
+	''' The program loads its card pictures from getAppDir() &amp; "cards/_...", and the base directory
+	''' of a program started with mono ends with "/". The test runner's domain under Mono has none,
+	''' so it is added here.
+	''' </summary>
+	Shared Sub New()
+		Dim strBase As String = AppDomain.CurrentDomain.BaseDirectory
+		If Not strBase.EndsWith("/") Then
+			GetType(AppDomain).GetProperty("SetupInformationNoCopy", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(AppDomain.CurrentDomain).ApplicationBase = strBase & "/"
+		End If
+	End Sub
+
 	Protected Sub New()
 		Directory.CreateDirectory(WorkDir)
 		Environment.CurrentDirectory = WorkDir

@@ -1,0 +1,161 @@
+Imports System.Text.RegularExpressions
+
+''' <summary>
+''' Hands at the table: deal, hit, stand and next deal, then the rules that the hands rest on. The
+''' cards are random, so the rule tests set the hand's state through RiggedTable before Stand.
+''' </summary>
+Public Class HandTests
+	Inherits TableTest
+
+	''' <summary>A table whose hand can be set as the cards would set it.</summary>
+	Private Class RiggedTable
+		Inherits BlackjackForm
+
+		Public Sub SetPlayer(ByVal intTally As Integer, ByVal intAces As Integer)
+			intP1CardTally = intTally
+			intNumberofAces = intAces
+		End Sub
+
+		Public Sub SetDealer(ByVal intTally As Integer, ByVal intAces As Integer)
+			intDCardTally = intTally
+			intNumberofDAces = intAces
+		End Sub
+
+		Public Property PlayerCards As String
+			Get
+				Return arrListofP1Cards
+			End Get
+			Set(ByVal value As String)
+				arrListofP1Cards = value
+			End Set
+		End Property
+
+		Public Property DealerCards As String
+			Get
+				Return arrListofDCards
+			End Get
+			Set(ByVal value As String)
+				arrListofDCards = value
+			End Set
+		End Property
+	End Class
+
+	''' <summary>Deals until the player holds a hand that can take a hit (not 21).</summary>
+	Private Sub DealHittable()
+		Deal()
+		While Not Ctl("HitButton2").Enabled
+			Click("StandButton")
+			Click("NextDealButton")
+		End While
+	End Sub
+
+	''' <summary>Every card of the deck as PickRandomCard writes it, but the one left out, each followed by "»".</summary>
+	Private Function DeckWithout(ByVal strLeftOut As String) As String
+		Dim strDeck As String = ""
+		For Each strSuit In {"d", "h", "s", "c"}
+			For intNo = 1 To 13
+				Dim strCard = strSuit & intNo.ToString("00") & If(strSuit = "d" Or strSuit = "h", "2", "1") & "»" & If(intNo = 1, "AC", Math.Min(intNo, 10))
+				If strCard <> strLeftOut Then strDeck &= strCard & "»"
+			Next
+		Next
+		Return strDeck
+	End Function
+
+	Private Function Tally(ByVal strWho As String) As Integer
+		Return Regex.Match(Ctl("Test2").Text, "int" & strWho & "CardTally: (\d+)").Groups(1).Value
+	End Function
+
+	<Fact>
+	Public Sub DealShowsTwoCardsEachAndTakesBet()
+		Open()
+		Deal()
+		Assert.True(Ctl("CardPa").Visible And Ctl("CardPb").Visible And Ctl("CardDa").Visible)
+		Assert.True(Ctl("DealersHiddenCard").Visible)
+		Assert.True(Table.Controls.GetChildIndex(Ctl("DealersHiddenCard")) < Table.Controls.GetChildIndex(Ctl("CardDb")))
+		Assert.Equal("480", Ctl("BankAmount").Text)
+		Assert.True(Ctl("HitButton2").Visible)
+	End Sub
+
+	<Fact>
+	Public Sub HitShowsThirdCard()
+		Open()
+		DealHittable()
+		Click("HitButton2")
+		Assert.True(Ctl("CardPc").Visible)
+		Assert.True(Ctl("HitButton3").Visible)
+		Assert.True(Ctl("HitButton3").Enabled Or Ctl("HitButton3").Text = "Blackjack" Or Ctl("HitButton3").Text = "Busted")
+	End Sub
+
+	<Fact>
+	Public Sub StandPlaysDealerAndSavesBank()
+		File.WriteAllText("savedgames.bj", "BANKDATA:ann:500[bob:320[")
+		Open()
+		Deal("ann")
+		Click("StandButton")
+		Assert.False(Ctl("DealersHiddenCard").Visible)
+		Assert.True(Ctl("CardDb").Visible)
+		Assert.Contains("intP1CardTally: ", Ctl("Test2").Text)
+		Assert.Contains("intDCardTally: ", Ctl("Test2").Text)
+		Assert.Equal("BANKDATA:ann:480[bob:320[", SavedGame())
+		Assert.True(Ctl("NextDealButton").Visible)
+	End Sub
+
+	<Fact>
+	Public Sub NextDealDealsFreshHand()
+		Open()
+		DealHittable()
+		Click("HitButton2")
+		Click("StandButton")
+		Click("NextDealButton")
+		Assert.False(Ctl("CardPc").Visible Or Ctl("CardDc").Visible)
+		Assert.True(Ctl("CardPa").Visible And Ctl("CardPb").Visible And Ctl("CardDa").Visible And Ctl("CardDb").Visible)
+		Assert.True(Ctl("DealersHiddenCard").Visible)
+		Assert.Equal(CStr(CInt(File.ReadAllText("savedgames.bj").Split(":"c)(2).TrimEnd("["c)) - 20), Ctl("BankAmount").Text)
+	End Sub
+
+	<Fact>
+	Public Sub PlayerAcesComeDownAtStand()
+		Dim rig As New RiggedTable
+		Open(rig)
+		Deal()
+		For Each intCase In {({25, 1, 15}), ({32, 2, 12}), ({25, 0, 25})}
+			rig.SetPlayer(intCase(0), intCase(1))
+			rig.SetDealer(18, 0)
+			Click("StandButton")
+			Assert.Equal(intCase(2), Tally("P1"))
+			Click("NextDealButton")
+		Next
+	End Sub
+
+	<Fact>
+	Public Sub DealerDrawsAtSeventeenAndStopsAbove()
+		Dim rig As New RiggedTable
+		Open(rig)
+		Deal()
+		rig.SetDealer(17, 0)
+		Click("StandButton")
+		Assert.True(Ctl("CardDc").Visible)
+		Assert.True(Tally("D") > 17)
+
+		Click("NextDealButton")
+		rig.SetDealer(18, 0)
+		Click("StandButton")
+		Assert.False(Ctl("CardDc").Visible)
+		Assert.Equal(18, Tally("D"))
+	End Sub
+
+	<Fact>
+	Public Sub NoCardIsDealtTwiceIntoOneHand()
+		Dim rig As New RiggedTable
+		Open(rig)
+		DealHittable()
+		rig.PlayerCards = DeckWithout("c131»10")
+		Click("HitButton2")
+		Assert.EndsWith("c131»10»", rig.PlayerCards)
+
+		rig.DealerCards = DeckWithout("d012»AC")
+		rig.SetDealer(17, 0)
+		Click("StandButton")
+		Assert.EndsWith("d012»AC»", rig.DealerCards)
+	End Sub
+End Class
