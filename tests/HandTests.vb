@@ -19,6 +19,7 @@ Public Class HandTests
 		Public Sub SetDealer(ByVal intTally As Integer, ByVal intAces As Integer)
 			intDCardTally = intTally
 			intNumberofDAces = intAces
+			intDealerBlackjack = 0
 		End Sub
 
 		Public Property PlayerCards As String
