@@ -111,7 +111,7 @@ Public Class HandTests
 		Assert.False(Ctl("CardPc").Visible Or Ctl("CardDc").Visible)
 		Assert.True(Ctl("CardPa").Visible And Ctl("CardPb").Visible And Ctl("CardDa").Visible And Ctl("CardDb").Visible)
 		Assert.True(Ctl("DealersHiddenCard").Visible)
-		Assert.Equal(CStr(CInt(File.ReadAllText("savedgames.bj").Split(":"c)(2).TrimEnd("["c)) - 20), Ctl("BankAmount").Text)
+		Assert.Equal(CStr(CInt(SavedGame().Split(":"c)(2).TrimEnd("["c)) - 20), Ctl("BankAmount").Text)
 	End Sub
 
 	<Fact>
