@@ -48,8 +48,8 @@ Public Class BlackjackForm
 	Protected intPlayerWins As Integer = 0
 	Protected intDealerWins As Integer = 0
 	''' <summary>
-	''' First reduced player tally found to be 21 or less. It stays set for the rest of the hand and
-	''' is cleared only at Stand.
+	''' First reduced player tally found to be 21 or less. A hit's tally takes it and clears it, so
+	''' the next card adds to that tally.
 	''' </summary>
 	Protected intNewBestFound As Integer = 0
 	Protected AceIndex As Integer = 0
@@ -154,6 +154,7 @@ Public Class BlackjackForm
 							sr.Close()
 						End If
 					Catch exp As Exception
+						If Not sr Is Nothing Then sr.Close()
 						Test2.Text &= exp.Message
 					End Try
 					Try
@@ -433,7 +434,8 @@ Public Class BlackjackForm
 				HitButton2.Text = "Blackjack"
 				HitButton2.Enabled = False
 			End If
-			If intP1CardTally > 21 Then
+			' Two aces make 22, which is not busted: the next hit or Stand brings an ace down to 1.
+			If intP1CardTally > 21 And intNumberofAces = 0 Then
 				intP1Busted = 1
 				HitButton2.Text = "Busted"
 				HitButton2.Enabled = False
@@ -508,11 +510,13 @@ Public Class BlackjackForm
 						If intNumberofAces > 0 Then
 							' Each ace counted at 11 is brought down by 10, and the first tally
 							' that reaches 21 or less is kept. For example, 11 + 9 + 5 = 25 with
-							' one ace gives 15.
+							' one ace gives 15. The aces brought down to reach it leave
+							' intNumberofAces, which counts the aces still at 11.
 							For AceIndex = 0 To intNumberofAces - 1
 								intP1CardTally = intP1CardTally - 10
 								intHadAces = 1
 								If intNewBestFound = 0 Then
+									intNumberofAces = intNumberofAces - 1
 									If intP1CardTally <= 21 Then
 										intNewBestFound = intP1CardTally
 									End If
@@ -524,6 +528,7 @@ Public Class BlackjackForm
 				'So we have a new best card tally
 				If intNewBestFound > 0 Then
 					intP1CardTally = intNewBestFound
+					intNewBestFound = 0
 				End If
 				If intP1CardTally = 21 Then PlayerBlackjack = 1
 
@@ -579,6 +584,7 @@ Public Class BlackjackForm
 								intP1CardTally = intP1CardTally - 10
 								intHadAces = 1
 								If intNewBestFound = 0 Then
+									intNumberofAces = intNumberofAces - 1
 									If intP1CardTally <= 21 Then
 										intNewBestFound = intP1CardTally
 									End If
@@ -590,6 +596,7 @@ Public Class BlackjackForm
 				'So we have a new best card tally
 				If intNewBestFound > 0 Then
 					intP1CardTally = intNewBestFound
+					intNewBestFound = 0
 				End If
 				If intP1CardTally = 21 Then PlayerBlackjack = 1
 
@@ -645,6 +652,7 @@ Public Class BlackjackForm
 								intP1CardTally = intP1CardTally - 10
 								intHadAces = 1
 								If intNewBestFound = 0 Then
+									intNumberofAces = intNumberofAces - 1
 									If intP1CardTally <= 21 Then
 										intNewBestFound = intP1CardTally
 									End If
@@ -656,6 +664,7 @@ Public Class BlackjackForm
 				'So we have a new best card tally
 				If intNewBestFound > 0 Then
 					intP1CardTally = intNewBestFound
+					intNewBestFound = 0
 				End If
 				If intP1CardTally = 21 Then PlayerBlackjack = 1
 
@@ -711,6 +720,7 @@ Public Class BlackjackForm
 								intP1CardTally = intP1CardTally - 10
 								intHadAces = 1
 								If intNewBestFound = 0 Then
+									intNumberofAces = intNumberofAces - 1
 									If intP1CardTally <= 21 Then
 										intNewBestFound = intP1CardTally
 									End If
@@ -722,6 +732,7 @@ Public Class BlackjackForm
 				'So we have a new best card tally
 				If intNewBestFound > 0 Then
 					intP1CardTally = intNewBestFound
+					intNewBestFound = 0
 				End If
 				If intP1CardTally = 21 Then PlayerBlackjack = 1
 
@@ -777,6 +788,7 @@ Public Class BlackjackForm
 								intP1CardTally = intP1CardTally - 10
 								intHadAces = 1
 								If intNewBestFound = 0 Then
+									intNumberofAces = intNumberofAces - 1
 									If intP1CardTally <= 21 Then
 										intNewBestFound = intP1CardTally
 									End If
@@ -788,6 +800,7 @@ Public Class BlackjackForm
 				'So we have a new best card tally
 				If intNewBestFound > 0 Then
 					intP1CardTally = intNewBestFound
+					intNewBestFound = 0
 				End If
 				If intP1CardTally = 21 Then PlayerBlackjack = 1
 
@@ -842,6 +855,7 @@ Public Class BlackjackForm
 								intP1CardTally = intP1CardTally - 10
 								intHadAces = 1
 								If intNewBestFound = 0 Then
+									intNumberofAces = intNumberofAces - 1
 									If intP1CardTally <= 21 Then
 										intNewBestFound = intP1CardTally
 									End If
@@ -853,8 +867,10 @@ Public Class BlackjackForm
 				'So we have a new best card tally
 				If intNewBestFound > 0 Then
 					intP1CardTally = intNewBestFound
+					intNewBestFound = 0
 				End If
 				If intP1CardTally = 21 Then PlayerBlackjack = 1
+				If intP1CardTally > 21 Then intP1Busted = 1
 			End If
 			' Advances even past 7, where no branch matches and nothing more is dealt.
 			intTurnNumber = intTurnNumber + 1
@@ -1042,7 +1058,6 @@ Public Class BlackjackForm
 					If intDCardTally = 21 Then
 						intDealerBlackjack = 1
 					End If
-					If intDCardTally > 21 Then intDealerBusted = 1
 					intDTurnNumber = intDTurnNumber + 1
 				End If
 				' Corrects an ace after the first draw. For example, 16 plus an ace at 11 is 27,
@@ -1179,6 +1194,8 @@ Public Class BlackjackForm
 					End If
 				End While
 			End If
+			' Judged on the dealer's final tally, after every draw and ace correction.
+			If intDCardTally > 21 Then intDealerBusted = 1
 			' Hiding the cover reveals CardDb, the dealer's second card.
 			DealersHiddenCard.Enabled = False
 			DealersHiddenCard.Visible = False
@@ -1236,12 +1253,17 @@ Public Class BlackjackForm
 
 			If intP1Busted = 1 Then
 				Test2.Text &= PlayerP1Name & " busted" & vbCrLf
+				intDealerWins = 1
 			End If
 			If intDealerBusted = 1 Then
 				Test2.Text &= "Dealer busted" & vbCrLf
+				' A player who busted has lost, whatever the dealer drew.
+				If intP1Busted = 0 Then intPlayerWins = 1
 			End If
-			If intPlayerWins = 1 And intDealerWins = 1 Then
+			' With no bust, blackjacks and then the tallies decide the hand.
+			If intPlayerWins = 0 And intDealerWins = 0 Then
 				If PlayerBlackjack = 1 Then Test2.Text &= PlayerP1Name & " blackjack. " & (PlayerP1Name & " wins.") & vbCrLf
+				If PlayerBlackjack = 1 Then intPlayerWins = 1
 				If intDealerBlackjack = 1 Then Test2.Text &= "Dealer blackjack. Dealer wins." & vbCrLf
 				If ((21 - intDCardTally) < (21 - intP1CardTally)) And intDealerBlackjack <> 1 And PlayerBlackjack <> 1 Then
 					Test2.Text &= "Dealer wins. " & vbCrLf
@@ -1254,12 +1276,15 @@ Public Class BlackjackForm
 			End If
 			If intPlayerWins = 1 And intDealerWins = 0 Then
 				Test2.Text &= PlayerP1Name & " wins. "
+				' The bet taken at the deal comes back with as much again.
+				PlayerP1Account = PlayerP1Account + intBetAmount * 2
 			End If
 			If intPlayerWins = 0 And intDealerWins = 1 Then
 				Test2.Text &= "Dealer wins. "
 			End If
 
-			' The amount saved is the account after this hand's bet was deducted at the deal.
+			' The amount saved is the account after this hand's bet was deducted at the deal and any
+			' win was paid.
 			BankAmount.Text = PlayerP1Account
 			intP1BankAmount = PlayerP1Account
 			intUpdateAccountFound = 0
@@ -1333,6 +1358,10 @@ Public Class BlackjackForm
 			intNumberofDAces = 0
 			intNumberofAces = 0
 			intNewBestFound = 0
+			intP1Busted = 0
+			intDealerBusted = 0
+			intPlayerWins = 0
+			intDealerWins = 0
 			NextDealButton.Visible = True
 			NextDealButton.Enabled = True
 			' 0 blocks HitDealButton, which needs 1, and the hit buttons, which need 2 or more,
