@@ -226,8 +226,7 @@ Public Class HandTests
 		Dim rig As New RiggedTable
 		Open(rig)
 		DealHittable()
-		rig.PlayerCards = DeckWithout("c131»10")
-		Click("HitButton2")
+		Hit(rig, "c131»10")
 		Assert.EndsWith("c131»10»", rig.PlayerCards)
 
 		rig.DealerCards = DeckWithout("d012»AC")
