@@ -25,7 +25,7 @@ Partial Class BlackjackForm
     Friend WithEvents NametagP1 As System.Windows.Forms.Label
     Friend WithEvents NameEntry As System.Windows.Forms.TextBox
     Friend WithEvents GoButton As System.Windows.Forms.Button
-    Friend WithEvents Test2 As System.Windows.Forms.Label
+    Friend WithEvents InfoLabel As System.Windows.Forms.Label
     Friend WithEvents DealersHiddenCard As System.Windows.Forms.PictureBox
     Friend WithEvents HitButton2 As System.Windows.Forms.Button
     Friend WithEvents HitButton3 As System.Windows.Forms.Button
@@ -70,7 +70,7 @@ Partial Class BlackjackForm
         Me.NameEntry = New System.Windows.Forms.TextBox
         Me.GoButton = New System.Windows.Forms.Button
         Me.DealerLabel = New System.Windows.Forms.Label
-        Me.Test2 = New System.Windows.Forms.Label
+        Me.InfoLabel = New System.Windows.Forms.Label
         Me.CancelButton = New System.Windows.Forms.Button
         Me.DealersHiddenCard = New System.Windows.Forms.PictureBox
         Me.HitButton2 = New System.Windows.Forms.Button
@@ -207,14 +207,14 @@ Partial Class BlackjackForm
         Me.DealerLabel.Text = "Dealer"
         Me.DealerLabel.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
-        'Test2
+        'InfoLabel
         '
-        Me.Test2.Font = New System.Drawing.Font("Arial", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Test2.ForeColor = System.Drawing.Color.White
-        Me.Test2.Location = New System.Drawing.Point(394, 7)
-        Me.Test2.Name = "Test2"
-        Me.Test2.Size = New System.Drawing.Size(200, 160)
-        Me.Test2.TabIndex = 107
+        Me.InfoLabel.Font = New System.Drawing.Font("Arial", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.InfoLabel.ForeColor = System.Drawing.Color.White
+        Me.InfoLabel.Location = New System.Drawing.Point(394, 7)
+        Me.InfoLabel.Name = "InfoLabel"
+        Me.InfoLabel.Size = New System.Drawing.Size(200, 160)
+        Me.InfoLabel.TabIndex = 107
         '
         'CancelButton
         '
@@ -488,7 +488,7 @@ Partial Class BlackjackForm
         Me.Controls.Add(Me.StandButton)
         Me.Controls.Add(Me.Label14)
         Me.Controls.Add(Me.DealerLabel)
-        Me.Controls.Add(Me.Test2)
+        Me.Controls.Add(Me.InfoLabel)
         Me.Controls.Add(Me.NextDealButton)
         Me.Controls.Add(Me.HitButton8)
         Me.Controls.Add(Me.HitButton7)

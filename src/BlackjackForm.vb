@@ -53,7 +53,7 @@ Public Class BlackjackForm
 	''' </summary>
 	Protected intNewBestFound As Integer = 0
 	Protected AceIndex As Integer = 0
-	Protected intTest2OnTop As Integer = 0
+	Protected intAboutShown As Integer = 0
 
 
 	''' <summary>
@@ -111,7 +111,7 @@ Public Class BlackjackForm
 						y = 1
 						intloadScreen = 1
 					Catch exp As Exception
-						Test2.Text &= "Error Reading Saved Game File"
+						InfoLabel.Text &= "Error Reading Saved Game File"
 					End Try
 				Else
 					'file exists
@@ -155,7 +155,7 @@ Public Class BlackjackForm
 						End If
 					Catch exp As Exception
 						If Not sr Is Nothing Then sr.Close()
-						Test2.Text &= exp.Message
+						InfoLabel.Text &= exp.Message
 					End Try
 					Try
 						' y is still 0 when no record matched, or when reading failed before a
@@ -172,7 +172,7 @@ Public Class BlackjackForm
 							BankAmount.Text = CStr(PlayerP1Account)
 						End If
 					Catch exp As Exception
-						Test2.Text &= "Error Saving Game File " & exp.Message
+						InfoLabel.Text &= "Error Saving Game File " & exp.Message
 					End Try
 				End If
 				' intloadScreen is 1 only when a new record was written, so new players get
@@ -1241,46 +1241,46 @@ Public Class BlackjackForm
 			End If
 			If intP1CardTally = 21 Then PlayerBlackjack = 1
 
-			Test2.Text &= "intP1Busted: " & intP1Busted & vbCrLf
-			Test2.Text &= "intDealerBusted: " & intDealerBusted & vbCrLf
-			Test2.Text &= "intP1BJ: " & PlayerBlackjack & vbCrLf
-			Test2.Text &= "intDealerBlackjack: " & intDealerBlackjack & vbCrLf
-			Test2.Text &= "intPlayerWins: " & intPlayerWins & vbCrLf
-			Test2.Text &= "intDealerWins: " & intDealerWins & vbCrLf
+			InfoLabel.Text &= "intP1Busted: " & intP1Busted & vbCrLf
+			InfoLabel.Text &= "intDealerBusted: " & intDealerBusted & vbCrLf
+			InfoLabel.Text &= "intP1BJ: " & PlayerBlackjack & vbCrLf
+			InfoLabel.Text &= "intDealerBlackjack: " & intDealerBlackjack & vbCrLf
+			InfoLabel.Text &= "intPlayerWins: " & intPlayerWins & vbCrLf
+			InfoLabel.Text &= "intDealerWins: " & intDealerWins & vbCrLf
 
-			Test2.Text &= "intP1CardTally: " & intP1CardTally & vbCrLf
-			Test2.Text &= "intDCardTally: " & intDCardTally & vbCrLf
+			InfoLabel.Text &= "intP1CardTally: " & intP1CardTally & vbCrLf
+			InfoLabel.Text &= "intDCardTally: " & intDCardTally & vbCrLf
 
 			If intP1Busted = 1 Then
-				Test2.Text &= PlayerP1Name & " busted" & vbCrLf
+				InfoLabel.Text &= PlayerP1Name & " busted" & vbCrLf
 				intDealerWins = 1
 			End If
 			If intDealerBusted = 1 Then
-				Test2.Text &= "Dealer busted" & vbCrLf
+				InfoLabel.Text &= "Dealer busted" & vbCrLf
 				' A player who busted has lost, whatever the dealer drew.
 				If intP1Busted = 0 Then intPlayerWins = 1
 			End If
 			' With no bust, blackjacks and then the tallies decide the hand.
 			If intPlayerWins = 0 And intDealerWins = 0 Then
-				If PlayerBlackjack = 1 Then Test2.Text &= PlayerP1Name & " blackjack. " & (PlayerP1Name & " wins.") & vbCrLf
+				If PlayerBlackjack = 1 Then InfoLabel.Text &= PlayerP1Name & " blackjack. " & (PlayerP1Name & " wins.") & vbCrLf
 				If PlayerBlackjack = 1 Then intPlayerWins = 1
-				If intDealerBlackjack = 1 Then Test2.Text &= "Dealer blackjack. Dealer wins." & vbCrLf
+				If intDealerBlackjack = 1 Then InfoLabel.Text &= "Dealer blackjack. Dealer wins." & vbCrLf
 				If ((21 - intDCardTally) < (21 - intP1CardTally)) And intDealerBlackjack <> 1 And PlayerBlackjack <> 1 Then
-					Test2.Text &= "Dealer wins. " & vbCrLf
+					InfoLabel.Text &= "Dealer wins. " & vbCrLf
 					intDealerWins = 1
 				ElseIf ((21 - intDCardTally) >= (21 - intP1CardTally)) And PlayerBlackjack <> 1 And intDealerBlackjack <> 1 Then
-					Test2.Text &= "Player wins. " & vbCrLf
+					InfoLabel.Text &= "Player wins. " & vbCrLf
 					intPlayerWins = 1
 				End If
-				Test2.Text &= vbCrLf
+				InfoLabel.Text &= vbCrLf
 			End If
 			If intPlayerWins = 1 And intDealerWins = 0 Then
-				Test2.Text &= PlayerP1Name & " wins. "
+				InfoLabel.Text &= PlayerP1Name & " wins. "
 				' The bet taken at the deal comes back with as much again.
 				PlayerP1Account = PlayerP1Account + intBetAmount * 2
 			End If
 			If intPlayerWins = 0 And intDealerWins = 1 Then
-				Test2.Text &= "Dealer wins. "
+				InfoLabel.Text &= "Dealer wins. "
 			End If
 
 			' The amount saved is the account after this hand's bet was deducted at the deal and any
@@ -1289,19 +1289,19 @@ Public Class BlackjackForm
 			intP1BankAmount = PlayerP1Account
 			intUpdateAccountFound = 0
 
-			Test2.Text &= intP1BankAmount
-			Test2.Text &= PlayerP1Account
-			Test2.Text &= BankAmount.Text
+			InfoLabel.Text &= intP1BankAmount
+			InfoLabel.Text &= PlayerP1Account
+			InfoLabel.Text &= BankAmount.Text
 
-			Test2.Text &= "intP1Busted: " & intP1Busted & vbCrLf
-			Test2.Text &= "intDealerBusted: " & intDealerBusted & vbCrLf
-			Test2.Text &= "intP1BJ: " & PlayerBlackjack & vbCrLf
-			Test2.Text &= "intDealerBlackjack: " & intDealerBlackjack & vbCrLf
-			Test2.Text &= "intPlayerWins: " & intPlayerWins & vbCrLf
-			Test2.Text &= "intDealerWins: " & intDealerWins & vbCrLf
+			InfoLabel.Text &= "intP1Busted: " & intP1Busted & vbCrLf
+			InfoLabel.Text &= "intDealerBusted: " & intDealerBusted & vbCrLf
+			InfoLabel.Text &= "intP1BJ: " & PlayerBlackjack & vbCrLf
+			InfoLabel.Text &= "intDealerBlackjack: " & intDealerBlackjack & vbCrLf
+			InfoLabel.Text &= "intPlayerWins: " & intPlayerWins & vbCrLf
+			InfoLabel.Text &= "intDealerWins: " & intDealerWins & vbCrLf
 
-			Test2.Text &= "intP1CardTally: " & intP1CardTally & vbCrLf
-			Test2.Text &= "intDCardTally: " & intDCardTally & vbCrLf
+			InfoLabel.Text &= "intP1CardTally: " & intP1CardTally & vbCrLf
+			InfoLabel.Text &= "intDCardTally: " & intDCardTally & vbCrLf
 
 
 			' The whole line is read in and rebuilt with this player's record replaced. Other
@@ -1320,7 +1320,7 @@ Public Class BlackjackForm
 				' writing. A reader left open would make that call fail.
 				sr.Close()
 			Catch exp As Exception
-				Test2.Text &= exp.Message
+				InfoLabel.Text &= exp.Message
 			End Try
 
 			Try
@@ -1349,7 +1349,7 @@ Public Class BlackjackForm
 				swNewData.Flush()
 				swNewData.Close()
 			Catch exp As Exception
-				Test2.Text &= "Error Reading Saved Game File"
+				InfoLabel.Text &= "Error Reading Saved Game File"
 			End Try
 			intUpdateAccountFound = 0
 			strUpdatedBankAccounts = ""
@@ -1419,7 +1419,7 @@ Public Class BlackjackForm
 		Dim arrNo() As String
 		Dim strCardNo As String = ""
 
-		Test2.Text = ""
+		InfoLabel.Text = ""
 		Try
 			BetBox.Enabled = False
 			arrListofP1Cards = ""   'Players list starts off empty
@@ -1600,18 +1600,18 @@ Public Class BlackjackForm
 	End Sub
 
 	''' <summary>
-	''' Toggles Test2 between the info text and an empty label. This also clears any hand output
+	''' Toggles InfoLabel between the info text and an empty label. This also clears any hand output
 	''' collected there.
 	''' </summary>
-	Private Sub Test2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Test2.Click
+	Private Sub InfoLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InfoLabel.Click
 
 
-		If intTest2OnTop = 0 Then
-			intTest2OnTop = 1
-			Test2.Text = "Lorrafen's Blackjack" & vbCrLf & "Copyright © 2006 TorteTor Software" & vbCrLf & "Programming: BeltaLia" & vbCrLf & vbCrLf & "v1.0b3"
-		ElseIf intTest2OnTop = 1 Then
-			Test2.Text = ""
-			intTest2OnTop = 0
+		If intAboutShown = 0 Then
+			intAboutShown = 1
+			InfoLabel.Text = "Lorrafen's Blackjack" & vbCrLf & "Copyright © 2006 TorteTor Software" & vbCrLf & "Programming: BeltaLia" & vbCrLf & vbCrLf & "v1.0b3"
+		ElseIf intAboutShown = 1 Then
+			InfoLabel.Text = ""
+			intAboutShown = 0
 		End If
 	End Sub
 

@@ -72,7 +72,7 @@ Public Class HandTests
 	End Sub
 
 	Private Function Tally(ByVal strWho As String) As Integer
-		Return Regex.Match(Ctl("Test2").Text, "int" & strWho & "CardTally: (\d+)").Groups(1).Value
+		Return Regex.Match(Ctl("InfoLabel").Text, "int" & strWho & "CardTally: (\d+)").Groups(1).Value
 	End Function
 
 	<Fact>
@@ -104,8 +104,8 @@ Public Class HandTests
 		Click("StandButton")
 		Assert.False(Ctl("DealersHiddenCard").Visible)
 		Assert.True(Ctl("CardDb").Visible)
-		Assert.Contains("intP1CardTally: ", Ctl("Test2").Text)
-		Assert.Contains("intDCardTally: ", Ctl("Test2").Text)
+		Assert.Contains("intP1CardTally: ", Ctl("InfoLabel").Text)
+		Assert.Contains("intDCardTally: ", Ctl("InfoLabel").Text)
 		Assert.Contains(Ctl("BankAmount").Text, {"480", "520"})
 		Assert.Equal("BANKDATA:ann:" & Ctl("BankAmount").Text & "[bob:320[", SavedGame())
 		Assert.True(Ctl("NextDealButton").Visible)
@@ -136,8 +136,8 @@ Public Class HandTests
 		Assert.True(Ctl("CardPh").Visible)
 		rig.SetDealer(18, 0)
 		Click("StandButton")
-		Assert.Contains("ann busted", Ctl("Test2").Text)
-		Assert.Contains("Dealer wins", Ctl("Test2").Text)
+		Assert.Contains("ann busted", Ctl("InfoLabel").Text)
+		Assert.Contains("Dealer wins", Ctl("InfoLabel").Text)
 		Assert.Equal("BANKDATA:ann:" & intBank & "[", SavedGame())
 
 		' Player, dealer, what the hand adds to the bank after the bet of 20 was taken.
@@ -146,8 +146,8 @@ Public Class HandTests
 			rig.SetPlayer(intCase(0), 0)
 			rig.SetDealer(intCase(1), 0)
 			Click("StandButton")
-			Assert.DoesNotContain("busted", Ctl("Test2").Text)
-			Assert.Contains(If(intCase(2) > 0, "ann wins", "Dealer wins"), Ctl("Test2").Text)
+			Assert.DoesNotContain("busted", Ctl("InfoLabel").Text)
+			Assert.Contains(If(intCase(2) > 0, "ann wins", "Dealer wins"), Ctl("InfoLabel").Text)
 			intBank += intCase(2) - 20
 			Assert.Equal("BANKDATA:ann:" & intBank & "[", SavedGame())
 		Next
@@ -208,8 +208,8 @@ Public Class HandTests
 		rig.DealerCards = DeckWithout("c101»10", "h102»10")
 		Click("StandButton")
 		Assert.Equal(25, Tally("D"))
-		Assert.Contains("Dealer busted", Ctl("Test2").Text)
-		Assert.Contains("ann wins", Ctl("Test2").Text)
+		Assert.Contains("Dealer busted", Ctl("InfoLabel").Text)
+		Assert.Contains("ann wins", Ctl("InfoLabel").Text)
 
 		Click("NextDealButton")
 		rig.SetPlayer(17, 0)
@@ -217,8 +217,8 @@ Public Class HandTests
 		rig.DealerCards = DeckWithout("d012»AC")
 		Click("StandButton")
 		Assert.Equal(18, Tally("D"))
-		Assert.DoesNotContain("Dealer busted", Ctl("Test2").Text)
-		Assert.Contains("Dealer wins", Ctl("Test2").Text)
+		Assert.DoesNotContain("Dealer busted", Ctl("InfoLabel").Text)
+		Assert.Contains("Dealer wins", Ctl("InfoLabel").Text)
 	End Sub
 
 	<Fact>

@@ -62,9 +62,9 @@ Public Class TableTests
 
 	<Fact>
 	Public Sub InfoLabelTogglesAboutText()
-		Click("Test2")
-		Assert.StartsWith("Lorrafen's Blackjack", Ctl("Test2").Text)
-		Click("Test2")
-		Assert.Equal("", Ctl("Test2").Text)
+		Click("InfoLabel")
+		Assert.StartsWith("Lorrafen's Blackjack", Ctl("InfoLabel").Text)
+		Click("InfoLabel")
+		Assert.Equal("", Ctl("InfoLabel").Text)
 	End Sub
 End Class
