@@ -5,9 +5,9 @@ Public Class PickRandomCard
 	Function clsRandomCard() 'generates one random card from the 52-card deck
 		Dim Pick() As String
 		Dim s() As String
-		Dim SpltCardNum As Integer = 1
+		Dim LowestCardNum As Integer = 1
 
-		Dim strRandomCard As Object = 0
+		Dim intRandomCard As Integer = 0
 		Dim Ra As Integer
 		Dim GeneratedCard As String = ""
 
@@ -17,11 +17,11 @@ Public Class PickRandomCard
 
 
 		' Rnd stays below 1, so this yields 1 to 52. For example, Rnd 0.99 gives Int(52.48) = 52.
-		strRandomCard = Int((52 - SpltCardNum + 1) * Rnd() + SpltCardNum)
+		intRandomCard = Int((52 - LowestCardNum + 1) * Rnd() + LowestCardNum)
 		' Shift to 0-51 to index the 52 entries of s.
-		strRandomCard = strRandomCard - 1
+		intRandomCard = intRandomCard - 1
 
-		GeneratedCard = s(strRandomCard)
+		GeneratedCard = s(intRandomCard)
 		Pick = Split(GeneratedCard, "-")
 
 		' Dashes are dropped, so "h-12-2-10" becomes "h122»10".
