@@ -115,7 +115,6 @@ Public Class BlackjackForm
 					End Try
 				Else
 					'file exists
-					Dim numlines As Integer = 0
 					Try
 						If y = 0 Then
 							sr = System.IO.File.OpenText(SAVEDGAMEFILE)
@@ -149,7 +148,6 @@ Public Class BlackjackForm
 							' lookup.
 							While Not stlSavedGame Is Nothing
 								stlSavedGame = sr.ReadLine()
-								numlines += 1
 							End While
 							sr.Close()
 						End If
@@ -216,7 +214,6 @@ Public Class BlackjackForm
 
 	Private Sub BlackjackForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		Dim intRandomValue As Integer   'Seed value
-		Dim HoldCard As New PickRandomCard   'create class object
 		Try
 			Randomize(intRandomValue)       'Initialize random number generator
 			intRandomValue = Now.Second     'Use system time
@@ -263,7 +260,6 @@ Public Class BlackjackForm
 		Catch exp As Exception
 		End Try
 		intRandomValue = Nothing    'Clear the variable
-		HoldCard = Nothing      'Remove class object from memory
 	End Sub
 
 	Private Sub CancelButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CancelButton.Click
@@ -991,7 +987,6 @@ Public Class BlackjackForm
 		Dim intP1BankAmount As Integer
 		Dim J As Integer = 0
 		Dim x As Integer
-		Dim y As Integer = 0
 
 		Dim strSuit As String = ""
 		Dim strCardType As String = ""
@@ -1396,7 +1391,6 @@ Public Class BlackjackForm
 		J = 0
 		strCardNo = Nothing
 		arrNo = Nothing
-		y = 0
 		strSuit = Nothing
 		strCardType = Nothing
 		strNo = Nothing
